@@ -48,8 +48,8 @@ Module MultiChannelControl
     End Function
     Public Sub AddWAInstance()
         FrmAddIntance.ShowDialog()
-        ' An empty name creates nothing and leaves the list and tabs unchanged.
-        If Not FrmAddIntance.InstanceName = "" Then
+        ' An empty name, or one already shown, creates nothing and leaves the list and tabs unchanged.
+        If Not FrmAddIntance.InstanceName = "" AndAlso Not IsInstanceExsist(FrmAddIntance.InstanceName) Then
             Instance = New Waintance
             Instance.Name = FrmAddIntance.InstanceName
             Instance.Initiate()
@@ -66,7 +66,6 @@ Module MultiChannelControl
         Next
         Dim res As Object = Nothing
         For Each i As Waintance In WAInstances
-            ' If several sessions share the name, the last one found is removed.
             If i.Name = Name Then
                 res = i
             End If

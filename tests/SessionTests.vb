@@ -32,6 +32,7 @@ Public Class SessionTests
     Public Sub AddGivesEachNamedSessionATabAndItsOwnProfile()
         Click(0, "Sales")
         Click(0, "Support")
+        Click(0, "Sales")
         Click(0)
         Click(0, "Closed", ok:=False)
         AssertShown("Sales", "Support")
